@@ -58,6 +58,8 @@ Public Class GenFunction
 
     ''' <summary>Runs the script when the page loads, registered through the page's ScriptManager or through ClientScript.</summary>
     Public Sub RunScript(ByVal page As System.Web.UI.Page, ByVal script As String, ByVal useScriptManager As Boolean)
+        ' The startup scripts are written one after another into one block, so each must end its statement.
+        script &= ";"
         If useScriptManager Then
             System.Web.UI.ScriptManager.RegisterStartupScript(page, page.GetType(), script, script, True)
         Else
