@@ -1,33 +1,30 @@
 Public Class SmsTests
 
-    Private Const ServiceParam As String = " FROM service_param WHERE module_code = 'MSS' AND param_name = 'TELECONSULT INVITATION SMS'"
+    Private Const ServiceParam As String = " WHERE module_code = 'MSS' AND param_name = 'TELECONSULT INVITATION SMS'"
 
-    ''' <summary>Sends an SMS invitation for a new time appointment (09:15 AM tomorrow); returns its queued row and what it was expected to say.</summary>
-    Private Shared Function SendSms(ByRef bkSlno As String) As String
+    ''' <summary>Sends an SMS invitation for a new time appointment (09:15 AM tomorrow); returns its BkSlno, meeting and queued row.</summary>
+    Private Shared Function SendSms() As (BkSlno As String, MeetingId As String, Row As String)
         Dim appDate As Date = Date.Today.AddDays(1)
-        bkSlno = AddAppointment(appDate, appDate.AddHours(9.25))
-        Dim mobile As String = "98" & bkSlno
-        Assert.Equal("True", SendInvitation(SignedIn(), bkSlno, "09:15 AM", "S", mobile))
-        Return Query("SELECT concat_ws('|', mobile_no, message, message_type, mh_code, module_code) FROM sms_queue WHERE mobile_no = @p0", mobile)
+        Dim bkSlno As String = AddAppointment(appDate, appDate.AddHours(9.25))
+        Assert.Equal("True", SendInvitation(SignedIn(), bkSlno, "09:15 AM", "S", "98" & bkSlno))
+        Return (bkSlno, CStr(Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)),
+                CStr(Query("SELECT concat_ws('|', mobile_no, message, message_type, mh_code, module_code) FROM sms_queue WHERE mobile_no = @p0", "98" & bkSlno)))
     End Function
 
     <Fact>
     Public Sub QueuesTheDefaultTextAndThenTheHospitalsTemplate()
-        Dim bkSlno As String = Nothing
-        Dim row As String = SendSms(bkSlno)
-        Dim meetingId As String = Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)
-        Dim appDate As String = Date.Today.AddDays(1).ToString("dd/MM/yyyy")
-        Assert.Equal(String.Join("|", "98" & bkSlno,
-            "Hi Ms. Asha " & bkSlno & ", Your teleconsultation with Dr. Varma " & bkSlno & " is scheduled on " & appDate & " Time:09:15 AM. Please follow the link on time " & MeetingUrl & "/" & meetingId,
-            Query("SELECT moc_desc" & ServiceParam), "TH", "WE"), row)
+        Dim sms = SendSms()
+        Assert.Equal(String.Join("|", "98" & sms.BkSlno,
+            "Hi Ms. Asha " & sms.BkSlno & ", Your teleconsultation with Dr. Varma " & sms.BkSlno & " is scheduled on " & Date.Today.AddDays(1).ToString("dd/MM/yyyy") &
+            " Time:09:15 AM. Please follow the link on time " & MeetingUrl & "/" & sms.MeetingId,
+            Query("SELECT moc_desc FROM service_param" & ServiceParam), "TH", "WE"), sms.Row)
 
-        Query("UPDATE service_param SET smstemplate = 'Join <TELECONSULTLINK> (<MEETINGID>) for <PATIENTID>'" & ServiceParam.Replace(" FROM service_param", ""))
+        Query("UPDATE service_param SET smstemplate = 'Join <TELECONSULTLINK> (<MEETINGID>) for <PATIENTID>'" & ServiceParam)
         Try
-            row = SendSms(bkSlno)
-            meetingId = Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)
-            Assert.Contains("|Join " & MeetingUrl & "/" & meetingId & " (" & meetingId & ") for " & bkSlno & "|", row)
+            sms = SendSms()
+            Assert.Contains("|Join " & MeetingUrl & "/" & sms.MeetingId & " (" & sms.MeetingId & ") for " & sms.BkSlno & "|", sms.Row)
         Finally
-            Query("UPDATE service_param SET smstemplate = ''" & ServiceParam.Replace(" FROM service_param", ""))
+            Query("UPDATE service_param SET smstemplate = ''" & ServiceParam)
         End Try
     End Sub
 
