@@ -8,7 +8,7 @@ Public Class EmailTests
         Dim invTo As String = bkSlno.ToLower() & ".first@example.com"
 
         Assert.Equal("True", SendInvitation(client, bkSlno, "10:30 AM", "E", invTo))
-        Dim meetingId As String = Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)
+        Dim meetingId As String = MeetingIdOf(bkSlno)
         Assert.False(String.IsNullOrEmpty(meetingId))
         Assert.Equal(appDate.AddHours(10.5), Query("SELECT adc_teleconsulttime FROM appointment WHERE bk_slno = @p0", bkSlno))
         Dim mail As String = MailsTo(invTo).Single()
@@ -19,7 +19,7 @@ Public Class EmailTests
         ' Sent again, the invitation is for the saved meeting and its time.
         invTo = bkSlno.ToLower() & ".again@example.com"
         Assert.Equal("True", SendInvitation(client, bkSlno, "11:45 AM", "E", invTo))
-        Assert.Equal(meetingId, CStr(Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)))
+        Assert.Equal(meetingId, CStr(MeetingIdOf(bkSlno)))
         mail = MailsTo(invTo).Single()
         Assert.Contains(MeetingUrl & "/" & meetingId, mail)
         Assert.Contains("10:30 AM", mail)
@@ -32,7 +32,7 @@ Public Class EmailTests
         Assert.Equal("Invalid consultation time", SendInvitation(client, bkSlno, "", "E", "nobody@example.com"))
         Assert.Equal("Failed to find appointment", SendInvitation(client, "NOSUCH", "10:30 AM", "E", "nobody@example.com"))
         Assert.Equal("Invalid parameters", SendInvitation(client, "", "10:30 AM", "E", "nobody@example.com"))
-        Assert.IsType(Of DBNull)(Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno))
+        Assert.IsType(Of DBNull)(MeetingIdOf(bkSlno))
     End Sub
 
 End Class

@@ -17,6 +17,11 @@ Public Module Site
         End Using
     End Function
 
+    ''' <summary>The meeting saved on the appointment (DBNull while none is).</summary>
+    Public Function MeetingIdOf(ByVal bkSlno As String) As Object
+        Return Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)
+    End Function
+
     ''' <summary>
     ''' Adds a patient, a doctor of hospital TH and an appointment of theirs at location TL, all named by one new key,
     ''' which is the appointment's BkSlno. A NULL appTime makes it a token appointment.

@@ -7,7 +7,7 @@ Public Class SmsTests
         Dim appDate As Date = Date.Today.AddDays(1)
         Dim bkSlno As String = AddAppointment(appDate, appDate.AddHours(9.25))
         Assert.Equal("True", SendInvitation(SignedIn(), bkSlno, "09:15 AM", "S", "98" & bkSlno))
-        Return (bkSlno, CStr(Query("SELECT adc_teleconsultid FROM appointment WHERE bk_slno = @p0", bkSlno)),
+        Return (bkSlno, MeetingIdOf(bkSlno),
                 CStr(Query("SELECT concat_ws('|', mobile_no, message, message_type, mh_code, module_code) FROM sms_queue WHERE mobile_no = @p0", "98" & bkSlno)))
     End Function
 
