@@ -115,7 +115,7 @@ Partial Class EMR_TeleConsultInvitation
                         smsDto.Message = smsDto.Message.Replace("<TIME>", g.GetDateString(ConsultTime, "hh:mm tt"))
                         smsDto.Message = smsDto.Message.Replace("<TELECONSULTLINK>", tcmeet.MeetingJoinUrl)
                         smsDto.MobileNo = paramData("invTo")
-                        smsDto.MessageType = dt(0)("MOC_DESC") & ""
+                        smsDto.MessageType = If(Not IsNothing(dt) AndAlso dt.Rows.Count > 0, dt(0)("MOC_DESC") & "", "")
                         smsDto.MultiHospitalCode = HttpContext.Current.Session("HoCode")
                         smsDto.ModuleCode = "WE"
                         bSent = g.SendSMS(smsDto)

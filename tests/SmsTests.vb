@@ -12,7 +12,7 @@ Public Class SmsTests
     End Function
 
     <Fact>
-    Public Sub QueuesTheDefaultTextAndThenTheHospitalsTemplate()
+    Public Sub QueuesTheHospitalsTemplateOrElseTheDefaultText()
         Dim sms = SendSms()
         Assert.Equal(String.Join("|", "98" & sms.BkSlno,
             "Hi Ms. Asha " & sms.BkSlno & ", Your teleconsultation with Dr. Varma " & sms.BkSlno & " is scheduled on " & Date.Today.AddDays(1).ToString("dd/MM/yyyy") &
@@ -25,6 +25,14 @@ Public Class SmsTests
             Assert.Contains("|Join " & MeetingUrl & "/" & sms.MeetingId & " (" & sms.MeetingId & ") for " & sms.BkSlno & "|", sms.Row)
         Finally
             Query("UPDATE service_param SET smstemplate = ''" & ServiceParam)
+        End Try
+
+        Query("DELETE FROM service_param" & ServiceParam)
+        Try
+            sms = SendSms()
+            Assert.Contains("|Hi Ms. Asha " & sms.BkSlno & ", Your teleconsultation with Dr. Varma " & sms.BkSlno & " is scheduled on ", sms.Row)
+        Finally
+            Query("INSERT INTO service_param (module_code, param_name, moc_desc) VALUES ('MSS', 'TELECONSULT INVITATION SMS', 'TELECONSULT')")
         End Try
     End Sub
 
