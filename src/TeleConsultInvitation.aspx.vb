@@ -81,9 +81,9 @@ Partial Class EMR_TeleConsultInvitation
                         tcmeet = TeleApp.GetMeetingInfo(TeleConsultInfo, tcmeet)
                     End If
                     If paramData("invType") = "E" Then
-                        Dim fileName As String = System.Web.HttpContext.Current.Server.MapPath("~") & "\html\"
-                        Dim fileDir As New FileInfo(fileName & "TeleConsultInvitation.html")
-                        Dim HtmlReader As StreamReader = fileDir.OpenText
+                        Dim htmlDir As String = System.Web.HttpContext.Current.Server.MapPath("~") & "\html\"
+                        Dim htmlFile As New FileInfo(htmlDir & "TeleConsultInvitation.html")
+                        Dim HtmlReader As StreamReader = htmlFile.OpenText
                         Dim BodyText As String = System.Web.HttpContext.Current.Server.HtmlDecode(HtmlReader.ReadToEnd)
                         HtmlReader.Close()
                         BodyText = BodyText.Replace("[PatientID]", tcmeet.PatientID)
