@@ -63,7 +63,7 @@ Partial Class EMR_TeleConsultInvitation
                         Using rng As New System.Security.Cryptography.RNGCryptoServiceProvider
                             Dim randomBytes(3) As Byte
                             rng.GetBytes(randomBytes)
-                            tcmeet.Password = CStr(100000 + CInt(BitConverter.ToUInt32(randomBytes, 0) Mod 899999UI))
+                            tcmeet.Password = CStr(100000 + BitConverter.ToUInt32(randomBytes, 0) Mod 899999UI)
                         End Using
                         tcmeet.MeetingId = meetingId
                         tcmeet = TeleApp.GenerateInvitation(TeleConsultInfo, tcmeet)
